@@ -1,0 +1,3 @@
+Partial Public Class PAssessment_PatientConformation
+    Inherits System.Web.UI.Page
+End Class
